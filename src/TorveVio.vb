@@ -220,6 +220,7 @@ Public Class TorveVio
                 ElseIf TransID = 37 Then
                     If headermsg1 <> "" Then
                         Title = "TEMP. " & headermsg1 & " Copy"
+                        headermsg1 = Title
                     Else : Title = "TEMP. GRN Copy"
                     End If
                 ElseIf TransID = 4 Then
@@ -238,6 +239,7 @@ Public Class TorveVio
                 ElseIf TransID = 37 Then
                     If headermsg1 <> "" Then
                         Title = "TEMP. " & headermsg1
+                        headermsg1 = Title
                     Else : Title = "TEMP. GRN"
                     End If
                 ElseIf TransID = 4 Then
@@ -250,9 +252,9 @@ Public Class TorveVio
             End If
 
             Errorcheck = "ReportHeader"
-            ' A non-empty header message always wins over Title. The return branches copy
-            ' their title into headermsg1 so that it reaches the label. Title is printed only
-            ' when the header message is empty.
+            ' A non-empty header message always wins over Title. The branches that build on
+            ' it, and the return branches, copy their title into headermsg1 so that it reaches
+            ' the label. Title is printed only when the header message is empty.
             If headermsg1 <> "" Then
                 customreport.lblTitle.Text = headermsg1
             Else
