@@ -52,10 +52,12 @@ Public Class PrintTests
         Assert.Equal("Goods Receipt - Cancelled", Print(1, "GR", 46, "Copy").lblTitle.Text)
     End Sub
 
-    <Fact>
-    Public Sub MissingTransactionFailsNamingItsStep()
-        Dim ex = Assert.Throws(Of ApplicationException)(Function() Print(1, "GR", 99))
-        Assert.EndsWith("Errorcheck - ElteroWatch SupplierNode", ex.Message)
+    <Theory>
+    <InlineData(1, "GR", 99, "ElteroWatch SupplierNode")>
+    <InlineData(3, "GR", 45, "ElteroWatch Precision Values")>
+    Public Sub FailedPrintNamesItsStep(store As Integer, series As String, number As Integer, stepName As String)
+        Dim ex = Assert.Throws(Of ApplicationException)(Function() Print(store, series, number))
+        Assert.EndsWith("Errorcheck - " & stepName, ex.Message)
     End Sub
 
     <Theory>
@@ -72,11 +74,5 @@ Public Class PrintTests
     <Fact>
     Public Sub StoreBlockLeavesOutEmptyPincodeTelephoneAndTin()
         Assert.Equal("7 Lake Rd,Nashik", Print(2, "PR", 12).lblStoreDetails.Text)
-    End Sub
-
-    <Fact>
-    Public Sub UnknownStoreFailsAtPrecisionStep()
-        Dim ex = Assert.Throws(Of ApplicationException)(Function() Print(3, "GR", 45))
-        Assert.EndsWith("Errorcheck - ElteroWatch Precision Values", ex.Message)
     End Sub
 End Class
