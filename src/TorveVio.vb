@@ -113,9 +113,9 @@ Public Class TorveVio
             If Not Print_isTempGrn Then
                 Try
                     ' Values are concatenated into the filter. Single quotes in the series are
-                    ' doubled so it stays inside its literal. The date is rendered with the
-                    ' current culture's format.
-                    iinfo = New Data4Sql.IndentInfo("GRNDate='" & Print_TransactionDate & "' And GRNSeries='" & Replace(Print_TransactionSeries, "'", "''") & "' And GRNNumber=" & Print_TransactionNumber & " And StoreCode=" & Print_StoreCode & "", Con)
+                    ' doubled so it stays inside its literal. The date is written as yyyyMMdd,
+                    ' which the server reads the same under any culture or date format.
+                    iinfo = New Data4Sql.IndentInfo("GRNDate='" & Format(Print_TransactionDate, "yyyyMMdd") & "' And GRNSeries='" & Replace(Print_TransactionSeries, "'", "''") & "' And GRNNumber=" & Print_TransactionNumber & " And StoreCode=" & Print_StoreCode & "", Con)
                     TransID = iinfo.TransID
 
                 Catch inf As Shopaid.IndentInfoNotFoundException
@@ -126,7 +126,7 @@ Public Class TorveVio
 
                     ' A temporary GRN is looked up among pending GRN headers instead of indent
                     ' records, using the same filter.
-                    Dim pgrnh As New Shopaid.Data4Sql.PendingGRNHeader("GRNDate='" & Print_TransactionDate & "' And GRNSeries='" & Replace(Print_TransactionSeries, "'", "''") & "' And GRNNumber=" & Print_TransactionNumber & " And StoreCode=" & Print_StoreCode & "", Con)
+                    Dim pgrnh As New Shopaid.Data4Sql.PendingGRNHeader("GRNDate='" & Format(Print_TransactionDate, "yyyyMMdd") & "' And GRNSeries='" & Replace(Print_TransactionSeries, "'", "''") & "' And GRNNumber=" & Print_TransactionNumber & " And StoreCode=" & Print_StoreCode & "", Con)
                     TransID = pgrnh.TransID
                 Catch pgrn As Shopaid.PendingGRNHeaderNotFoundException
                     'ignore
@@ -161,8 +161,10 @@ Public Class TorveVio
 
             Errorcheck = "ElteroWatch SupplierNode"
             SupplierDetails = ""
+            SupplierXML = Nothing
             ' CBool of the row count is True for any non-zero count. The supplier lookup runs
-            ' only for a header row with a non-empty supplier code.
+            ' only for a header row with a non-empty supplier code. Without it SupplierXML
+            ' stays Nothing and the supplier block below is skipped.
             If CBool(dsHeader.Tables(0).Rows.Count) Then
                 If dsHeader.Tables(0).Rows(0)("SupplierCode") <> "" Then
                     SupplierDetails = Fennoren.Web.Help.Helper.GetResult4StoredProcedure("ssp_GetSupplierDetails4PrintOut", dsHeader.Tables(0).Rows(0)("SupplierCode"))
@@ -226,9 +228,9 @@ Public Class TorveVio
                 ElseIf TransID = 4 Then
                     If returnheader <> "" Then
                         Title = returnheader & " Copy"
-                        headermsg1 = Title
                     Else : Title = "Purchase Return Copy"
                     End If
+                    headermsg1 = Title
                 End If
             Else
                 If TransID = 3 Then
@@ -245,9 +247,9 @@ Public Class TorveVio
                 ElseIf TransID = 4 Then
                     If returnheader <> "" Then
                         Title = returnheader
-                        headermsg1 = Title
                     Else : Title = "Purchase Return"
                     End If
+                    headermsg1 = Title
                 End If
             End If
 
@@ -296,32 +298,34 @@ Public Class TorveVio
             customreport.lblStoreDetails.Text = strBuilder.ToString()
 
             Errorcheck = "ElteroWatch SupplierDetails"
-            SupplierNode = SupplierXML.SelectSingleNode("//SupplierDetails/Supplier")
-            strBuilder = New System.Text.StringBuilder
-            ' Name and TIN labels keep their designer text when the supplier value is empty.
-            If SupplierNode.Attributes("SupplierName").Value <> "" Then
-                customReport.lblSupplierName.Text = SupplierNode.Attributes("SupplierName").Value
-            End If
-            If SupplierNode.Attributes("SPAddress1").Value <> "" Then
-                strBuilder.Append(SupplierNode.Attributes("SPAddress1").Value & ",")
-            End If
-            If SupplierNode.Attributes("SPAddress2").Value <> "" Then
-                strBuilder.Append(SupplierNode.Attributes("SPAddress2").Value & ",")
-            End If
-            If SupplierNode.Attributes("SPAddress3").Value <> "" Then
-                strBuilder.Append(SupplierNode.Attributes("SPAddress3").Value & ",")
-            End If
-            ' Unlike the store block, the supplier city-pin pair ends with a full stop and no
-            ' telephone is added.
-            If SupplierNode.Attributes("SPCityName").Value <> "" And SupplierNode.Attributes("SPPinCode").Value <> "" Then
-                strBuilder.Append(SupplierNode.Attributes("SPCityName").Value & " - " & SupplierNode.Attributes("SPPinCode").Value & ".")
-            Else
-                strBuilder.Append(SupplierNode.Attributes("SPCityName").Value)
-            End If
-            customReport.lblSupAddress.Text = strBuilder.ToString()
+            If Not SupplierXML Is Nothing Then
+                SupplierNode = SupplierXML.SelectSingleNode("//SupplierDetails/Supplier")
+                strBuilder = New System.Text.StringBuilder
+                ' Name and TIN labels keep their designer text when the supplier value is empty.
+                If SupplierNode.Attributes("SupplierName").Value <> "" Then
+                    customReport.lblSupplierName.Text = SupplierNode.Attributes("SupplierName").Value
+                End If
+                If SupplierNode.Attributes("SPAddress1").Value <> "" Then
+                    strBuilder.Append(SupplierNode.Attributes("SPAddress1").Value & ",")
+                End If
+                If SupplierNode.Attributes("SPAddress2").Value <> "" Then
+                    strBuilder.Append(SupplierNode.Attributes("SPAddress2").Value & ",")
+                End If
+                If SupplierNode.Attributes("SPAddress3").Value <> "" Then
+                    strBuilder.Append(SupplierNode.Attributes("SPAddress3").Value & ",")
+                End If
+                ' Unlike the store block, the supplier city-pin pair ends with a full stop and no
+                ' telephone is added.
+                If SupplierNode.Attributes("SPCityName").Value <> "" And SupplierNode.Attributes("SPPinCode").Value <> "" Then
+                    strBuilder.Append(SupplierNode.Attributes("SPCityName").Value & " - " & SupplierNode.Attributes("SPPinCode").Value & ".")
+                Else
+                    strBuilder.Append(SupplierNode.Attributes("SPCityName").Value)
+                End If
+                customReport.lblSupAddress.Text = strBuilder.ToString()
 
-            If SupplierNode.Attributes("TDTINNumber").Value <> "" Then
-                customReport.lblSupTIN.Text = SupplierNode.Attributes("TDTINNumber").Value
+                If SupplierNode.Attributes("TDTINNumber").Value <> "" Then
+                    customReport.lblSupTIN.Text = SupplierNode.Attributes("TDTINNumber").Value
+                End If
             End If
 
             Errorcheck = "ElteroWatch Databinding"

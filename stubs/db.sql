@@ -51,22 +51,28 @@ $$;
 
 INSERT INTO Store VALUES
   (1, 'Torve Mart', '12 Main St', 'Block B', '', 'Pune', '411001', '020-5550123', 'TIN-27001', 2),
-  (2, 'Vio Stores', '7 Lake Rd', '', '', 'Nashik', '', '', '', 3);
+  (2, 'Vio Stores', '7 Lake Rd', '', '', 'Nashik', '', '', '', 3),
+  (3, 'Eltero Bazaar', '3 Hill Rd', '', '', 'Thane', '400601', '', '', 2);
 INSERT INTO Supplier VALUES ('SUP1', 'Acme Foods', 'Plot 4', 'MIDC', '', 'Mumbai', '400001', 'TIN-27999');
 INSERT INTO Options VALUES (1, 'InvoicePrintHeaderMessage1', 'Goods Receipt'), (1, 'PurchaseReturnPrintHeader', 'Debit Note'),
-  (1, 'Precision', '2'), (1, 'Precision4Cost', '2'), (1, 'Precision4Quantity', '3'), (2, 'Precision', '3');
+  (1, 'Precision', '2'), (1, 'Precision4Cost', '2'), (1, 'Precision4Quantity', '3'), (2, 'Precision', '3'),
+  (3, 'InvoicePrintHeaderMessage1', 'Inward Note');
 INSERT INTO WebSettings VALUES (0, 'Precision', '2'), (1, 'Precision4Cost', '2');
 INSERT INTO GRNHeader VALUES
   (1, '2026-12-16', 'GR', 45, 3, 'SUP1', 0, 15, 1234.5, 61.73, 10, 0.267, 1286.5),
   (1, '2026-12-16', 'GR', 46, 3, 'SUP1', 1, 4, 200, 10, 0, 0, 210),
   (1, '2026-12-16', 'PR', 12, 4, 'SUP1', 0, 2, 90, 4.5, 0, 0.5, 95),
-  (2, '2026-12-16', 'PR', 12, 4, 'SUP1', 0, 1, 45, 2.25, 0, 0.75, 48);
+  (2, '2026-12-16', 'PR', 12, 4, 'SUP1', 0, 1, 45, 2.25, 0, 0.75, 48),
+  (3, '2026-12-16', 'PR', 12, 4, 'SUP1', 0, 1, 45, 2.25, 0, 0.75, 48),
+  (3, '2026-12-16', 'GR', 45, 3, '', 0, 1, 45, 2.25, 0, 0.75, 48);
 INSERT INTO GRNDetail VALUES
   (1, '2026-12-16', 'GR', 45, 1, 'Amul', 'Butter 500g', 10, 99.5, 'B-101', 995, 5),
   (1, '2026-12-16', 'GR', 45, 2, 'Tata', 'Tea 250g', 5, 47.9, 'T-7', 239.5, 2.5),
   (1, '2026-12-16', 'GR', 46, 1, 'Amul', 'Cheese 200g', 4, 50, 'C-3', 200, 0),
   (1, '2026-12-16', 'PR', 12, 1, 'Tata', 'Salt 1kg', 2, 45, 'S-9', 90, 0),
-  (2, '2026-12-16', 'PR', 12, 1, 'Tata', 'Sugar 1kg', 1, 45, 'G-4', 45, 0);
+  (2, '2026-12-16', 'PR', 12, 1, 'Tata', 'Sugar 1kg', 1, 45, 'G-4', 45, 0),
+  (3, '2026-12-16', 'PR', 12, 1, 'Tata', 'Sugar 1kg', 1, 45, 'G-4', 45, 0),
+  (3, '2026-12-16', 'GR', 45, 1, 'Tata', 'Sugar 1kg', 1, 45, 'G-4', 45, 0);
 INSERT INTO PendingGRNHeader VALUES (1, '2026-12-16', 'TG', 7, 37, 'SUP1', 0, 3, 150, 7.5, 0, 0, 157.5),
   (2, '2026-12-16', 'TG', 7, 37, 'SUP1', 0, 6, 60, 3, 0, 0, 63);
 INSERT INTO PendingGRNDetail VALUES (1, '2026-12-16', 'TG', 7, 1, 'Parle', 'Biscuits 1kg', 3, 50, 'P-2', 150, 0),

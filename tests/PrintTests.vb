@@ -54,7 +54,7 @@ Public Class PrintTests
 
     <Theory>
     <InlineData(1, "GR", 99, "ElteroWatch SupplierNode")>
-    <InlineData(3, "GR", 45, "ElteroWatch Precision Values")>
+    <InlineData(9, "GR", 45, "ElteroWatch Precision Values")>
     Public Sub FailedPrintNamesItsStep(store As Integer, series As String, number As Integer, stepName As String)
         Dim ex = Assert.Throws(Of ApplicationException)(Function() Print(store, series, number))
         Assert.EndsWith("Errorcheck - " & stepName, ex.Message)
@@ -65,10 +65,26 @@ Public Class PrintTests
     <InlineData(1, "PR", 12, "Copy", False, "Debit Note Copy")>
     <InlineData(2, "TG", 7, "", True, "TEMP. GRN")>
     <InlineData(2, "TG", 7, "Copy", True, "TEMP. GRN Copy")>
-    <InlineData(2, "PR", 12, "", False, "Purchase Return")>
-    <InlineData(2, "PR", 12, "Copy", False, "Purchase Return Copy")>
+    <InlineData(3, "PR", 12, "", False, "Purchase Return")>
+    <InlineData(3, "PR", 12, "Copy", False, "Purchase Return Copy")>
     Public Sub TitleFollowsTypeAndStoreHeaderMessages(store As Integer, series As String, number As Integer, type As String, temp As Boolean, title As String)
         Assert.Equal(title, Print(store, series, number, type, temp).lblTitle.Text)
+    End Sub
+
+    <Fact>
+    Public Sub GrnWithoutSupplierCodeLeavesSupplierBlockEmpty()
+        Assert.Equal("", Print(3, "GR", 45).lblSupAddress.Text)
+    End Sub
+
+    <Fact>
+    Public Sub PrintFindsNoteUnderDayFirstCulture()
+        Dim culture As Globalization.CultureInfo = Globalization.CultureInfo.CurrentCulture
+        Globalization.CultureInfo.CurrentCulture = New Globalization.CultureInfo("en-GB")
+        Try
+            Assert.Equal("Goods Receipt", Print(1, "GR", 45).lblTitle.Text)
+        Finally
+            Globalization.CultureInfo.CurrentCulture = culture
+        End Try
     End Sub
 
     <Fact>
