@@ -70,7 +70,7 @@ Public Class TorveVio
             Dim coststockdecimal As String = Fennoren.Web.Help.Helper.GetPrecision4FormatFnc(CInt(Fennoren.Web.Help.Helper.GetWebSettingsOptionValue("Precision4Cost", Print_StoreCode, Con, Nothing)))
             PrecisionrXtraReports = Fennoren.Web.Help.Helper.GetPrecision4XtraReports(Con, Print_StoreCode, Nothing, Nothing, Nothing, Nothing, Nothing)
             Dim sp As New Data4Sql.Store("StoreCode=" & Print_StoreCode, Con)
-            Dim customreport As New RPOElteroWatch()
+            Dim customReport As New RPOElteroWatch()
             Dim precisionvaluelist As String = Fennoren.Web.Help.Helper.GetPrecision4FormatFnc(sp.Precision)
             Dim strBuilder As System.Text.StringBuilder = Nothing
 
@@ -134,28 +134,28 @@ Public Class TorveVio
             End If
 
             Errorcheck = "ElteroWatch HeaderDS"
-            Dim dsheader As DataSet
+            Dim dsHeader As DataSet
             If Not Header Is Nothing Then
                 ' The text is parsed only when it carries the expected root tag. Otherwise
-                ' dsheader stays Nothing and its first use below fails inside the Try,
+                ' dsHeader stays Nothing and its first use below fails inside the Try,
                 ' reported under the label current at that point.
                 If Header.Contains("<InvoiceCopy>") Then
                     st = New StringReader(Header)
-                    dsheader = New DataSet()
-                    dsheader.ReadXml(st)
+                    dsHeader = New DataSet()
+                    dsHeader.ReadXml(st)
                 End If
             End If
 
             Errorcheck = "ElteroWatch DetailDs"
-            Dim dsdetail As DataSet
+            Dim dsDetail As DataSet
             If Not Detail Is Nothing Then
                 If Detail.Contains("<InvoiceDetails>") Then
                     st = New StringReader(Detail)
-                    dsdetail = New DataSet()
-                    dsdetail.ReadXml(st)
+                    dsDetail = New DataSet()
+                    dsDetail.ReadXml(st)
                     ' The first table is renamed because DataMember and every binding below
                     ' address it as "Products".
-                    dsdetail.Tables(0).TableName = "Products"
+                    dsDetail.Tables(0).TableName = "Products"
                 End If
             End If
 
@@ -258,15 +258,15 @@ Public Class TorveVio
             ' it, and the return branches, copy their title into headermsg1 so that it reaches
             ' the label. Title is printed only when the header message is empty.
             If headermsg1 <> "" Then
-                customreport.lblTitle.Text = headermsg1
+                customReport.lblTitle.Text = headermsg1
             Else
-                customreport.lblTitle.Text = Title
+                customReport.lblTitle.Text = Title
             End If
 
             Errorcheck = "StoreBrandName"
-            customreport.lblStoreBrandName.Text = StoreNode.Attributes("StoreBrandName").Value
-            customreport.cellGRNDate.Text = TDate
-            customreport.lblGRNno.Text = InvoiceNo
+            customReport.lblStoreBrandName.Text = StoreNode.Attributes("StoreBrandName").Value
+            customReport.cellGRNDate.Text = TDate
+            customReport.lblGRNno.Text = InvoiceNo
             strBuilder = New System.Text.StringBuilder()
 
             Errorcheck = "ElteroWatch StoreDetails"
@@ -295,7 +295,7 @@ Public Class TorveVio
             If StoreNode.Attributes("TINNumber").Value <> "" Then
                 strBuilder.Append(vbNewLine & "TIN : " & StoreNode.Attributes("TINNumber").Value)
             End If
-            customreport.lblStoreDetails.Text = strBuilder.ToString()
+            customReport.lblStoreDetails.Text = strBuilder.ToString()
 
             Errorcheck = "ElteroWatch SupplierDetails"
             If Not SupplierXML Is Nothing Then
@@ -329,7 +329,7 @@ Public Class TorveVio
             End If
 
             Errorcheck = "ElteroWatch Databinding"
-            customReport.DataSource = dsdetail
+            customReport.DataSource = dsDetail
             customReport.DataMember = "Products"
             ' Binding paths must match column names in the detail XML. They resolve through
             ' the "Products" table set as DataMember.
