@@ -47,7 +47,7 @@ Public Class TorveVio
     Dim SupplierDetails As String
     Dim SupplierXML As Xml.XmlDocument
     Dim SupplierNode As Xml.XmlNode
-    Dim PrecisionValue, PrecisionText, PreciosionDataBind, PrecisionrXtraReports As String
+    Dim PrecisionValue, PrecisionText, PrecisionDataBind, PrecisionXtraReports As String
     Dim Summary As DevExpress.XtraReports.UI.XRSummary
     Dim GHB As Boolean
     Public Function CreatePrint() As Object Implements Fennoren.Shopaid.Interfaces.IInvoicePrint.CreatePrint
@@ -68,7 +68,7 @@ Public Class TorveVio
             Dim CostAmtFormat As String = Fennoren.Web.Help.Helper.GetPrecision4FormatFnc(CInt(Fennoren.Web.Help.Helper.GetOptionValue4ParamKey("Precision4Cost", Print_StoreCode, Con, Nothing)))
             Dim QuantityFormat As String = Fennoren.Web.Help.Helper.GetPrecision4FormatFnc(CInt(Fennoren.Web.Help.Helper.GetOptionValue4ParamKey("Precision4Quantity", Print_StoreCode, Con, Nothing)))
             Dim coststockdecimal As String = Fennoren.Web.Help.Helper.GetPrecision4FormatFnc(CInt(Fennoren.Web.Help.Helper.GetWebSettingsOptionValue("Precision4Cost", Print_StoreCode, Con, Nothing)))
-            PrecisionrXtraReports = Fennoren.Web.Help.Helper.GetPrecision4XtraReports(Con, Print_StoreCode, Nothing, Nothing, Nothing, Nothing, Nothing)
+            PrecisionXtraReports = Fennoren.Web.Help.Helper.GetPrecision4XtraReports(Con, Print_StoreCode, Nothing, Nothing, Nothing, Nothing, Nothing)
             Dim sp As New Data4Sql.Store("StoreCode=" & Print_StoreCode, Con)
             Dim customReport As New RPOElteroWatch()
             Dim precisionvaluelist As String = Fennoren.Web.Help.Helper.GetPrecision4FormatFnc(sp.Precision)
