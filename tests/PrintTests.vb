@@ -1,14 +1,14 @@
 ' Each print goes through TorveVio as the host joins it, on the sample rows of stubs/db.sql.
 Public Class PrintTests
     Private Shared Function Print(store As Integer, series As String, number As Integer, Optional type As String = "", Optional temp As Boolean = False) As RPOElteroWatch
-        Dim host As IInvoicePrint = New TorveVio()
-        host.StoreCode = store
-        host.TransactionDate = #12/16/2026#
-        host.TransactionSeries = series
-        host.TransactionNumber = number
-        host.Type = type
-        host.isTempGRN = temp
-        Return host.CreatePrint()
+        Dim invoicePrint As IInvoicePrint = New TorveVio()
+        invoicePrint.StoreCode = store
+        invoicePrint.TransactionDate = #12/16/2026#
+        invoicePrint.TransactionSeries = series
+        invoicePrint.TransactionNumber = number
+        invoicePrint.Type = type
+        invoicePrint.isTempGRN = temp
+        Return invoicePrint.CreatePrint()
     End Function
 
     Private Shared Function Export(report As RPOElteroWatch) As String
